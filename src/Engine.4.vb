@@ -1,0 +1,167 @@
+Imports System.Data.SqlClient
+Imports System.Xml.XPath
+Imports System.Runtime.InteropServices
+Imports System.Drawing.Imaging
+Imports Independentsoft.Msg
+Imports System.Data.Common
+Imports Independentsoft
+Imports System.IO.Compression
+
+Partial Public Class Engine
+
+    Public Sub ImportHeading(strHeading As Object, myText As Object, Optional myText2 As Object = "")
+        On Error Resume Next
+        ' A text equal to strNumerator or strDenominator is not used as a heading, and myText2 is
+        ' used instead if it is not empty.
+        If myText <> "" And myText <> strNumerator And myText <> strDenominator Then
+            dt.Columns.Item(strHeading).ExtendedProperties("HeaderText") = myText
+        ElseIf myText2 <> "" Then
+            dt.Columns.Item(strHeading).ExtendedProperties("HeaderText") = myText2
+        End If
+    End Sub
+
+    Public Sub GetMetaData2()
+        ' A property that throws leaves its cell as it was, and the remaining properties are still
+        ' read.
+        On Error Resume Next
+        MetaDataFile2 = MetaDataFile.Properties.System
+        ' Headings are imported once, for the first file only.
+        If ExportPlease Then
+            ImportHeadings(MetaDataFile2)
+            ExportPlease = False
+        End If
+        ToAddMetadataString(intAddNum, 0) = MetaDataFile2.KindText.value
+        ToAddMetadataString(intAddNum, 1) = MetaDataFile2.PerceivedType.value
+        If chkStandard() Then
+            ToAddMetadataString(intAddNum, 2) = ConvertDate(MetaDataFile2.DateAccessed.value)
+            ToAddMetadataString(intAddNum, 3) = ConvertDate(MetaDataFile2.DateCreated.value)
+            ToAddMetadataString(intAddNum, 4) = ConvertDate(MetaDataFile2.DateModified.value)
+            ToAddMetadataString(intAddNum, 5) = ConvertDate(MetaDataFile2.ItemDate.value)
+            ToAddMetadataString(intAddNum, 6) = MetaDataFile2.Company.value
+            ToAddMetadataString(intAddNum, 7) = MetaDataFile2.ItemTypeText.value
+            ToAddMetadataString(intAddNum, 8) = MetaDataFile2.Title.value
+        End If
+        ' A start value of 0 means the group was not chosen. Otherwise it is the column index in
+        ' ToAddMetadataString.
+        If startStandardAuthors <> 0 Then
+            AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardAuthors)), MetaDataFile2.author.valueasobjecT)
+        End If
+        If startStandardCategories <> 0 Then
+            AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardCategories)), MetaDataFile2.Category.valueasobjecT)
+        End If
+        If startStandardComments <> 0 Then
+            AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardComments)), MetaDataFile2.Comment.valueasobjecT)
+        End If
+        If startStandardTags <> 0 Then
+            AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardTags)), MetaDataFile2.Keywords.valueasobjecT)
+        End If
+        If startStandardLessCommon <> 0 Then
+            AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardLessCommon)), MetaDataFile2.ItemAuthors.valueasobjecT)
+            ' The less common group fills two adjacent columns, the start and start + 1.
+            AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardLessCommon + 1)), MetaDataFile2.ItemParticipants.valueasobjecT)
+        End If
+        ' Dispatch must run on the numeric PerceivedType code before the next Select replaces it
+        ' with display text.
+        Select Case ToAddMetadataString(intAddNum, 1)
+            Case "2"
+                GetMetaDataImage()
+                GetMetaDataPhoto()
+            Case "3"
+                GetMetaDataAudio()
+                GetMetaDataMusic()
+                GetMetaDataMedia()
+            Case "4"
+                GetMetaDataVideo()
+                GetMetaDataMedia()
+            Case "6"
+                GetMetaDataDocument()
+            Case Else
+                Select Case ToAddMetadataString(intAddNum, 1)
+                    Case "-3", "-2"
+                        GetMetaDataDocument()
+                        ' Outlook data is read only when some communication column group is
+                        ' selected and column 3 of ToAddString equals ".MSG", ignoring case.
+                        If startOutlook <> 0 Or startCalendar <> 0 Or startCommunication <> 0 Or startContactCommon <> 0 Or startContactLessCommon <> 0 Or startJournal <> 0 Or startEmailCommon <> 0 Or startEmailLessCommon <> 0 Or startNote <> 0 Or startTask <> 0 Or startCommunicationBody <> 0 Then
+                            If UCase(ToAddString(intAddNum, 3)) = ".MSG" Then
+                                GetMetaDataCommunication()
+                            End If
+                        End If
+                End Select
+        End Select
+        Select Case ToAddMetadataString(intAddNum, 1)
+            Case "-3"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.Custom
+            Case "-2"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.Other
+            Case "-1"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.Folder
+            Case "0"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.Unknown
+            Case "1"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.Text
+            Case "2"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.Image
+            Case "3"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.Audio
+            Case "4"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.Video
+            Case "5"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.Compressed
+            Case "6"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.Document
+            Case "7"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.System
+            Case "8"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.Application
+            Case "9"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.GameMedia
+            Case "10"
+                ToAddMetadataString(intAddNum, 1) = My.Resources.FP.Contacts
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Multi-valued properties become one string joined by "; ", for example {"A","B"} gives "A;
+    ''' B". The output is cleared first, so a null property leaves "" rather than the previous row's
+    ''' value.
+    ''' </summary>
+    Public Sub AddValueAsObject(ByRef strOutput As Object, objMetaData As Object)
+        On Error Resume Next
+        strOutput = ""
+        If IsNothing(objMetaData) Then
+            Exit Sub
+        End If
+        Dim a As Object
+        For Each a In objMetaData
+            If strOutput <> "" Then
+                strOutput = strOutput & "; "
+            End If
+            strOutput = strOutput & a
+        Next
+    End Sub
+
+    Public Sub AddGPSAsObject(ByRef dblOutput As Object, objMetaData As Object)
+        On Error Resume Next
+        ' -2000 marks "no value" and stays only when the property is null or empty. The divisor
+        ' restarts at 1 for every coordinate.
+        dblOutput = -2000
+        dblGPSLevel = 1
+        If IsNothing(objMetaData) Then
+            Exit Sub
+        End If
+        Dim a As Object
+        For Each a In objMetaData
+            If dblOutput = -2000 Then
+                dblOutput = 0
+            End If
+            ' Each element is worth one sixtieth of the one before, as in degrees, minutes and
+            ' seconds: 51, 30, 36 gives 51 + 30/60 + 36/3600 = 51.51.
+            dblOutput = dblOutput + Val(a) / dblGPSLevel
+            dblGPSLevel *= 60
+            ' HasGPS is only ever set here, never cleared, so it records whether any coordinate
+            ' had parts.
+            HasGPS = True
+        Next
+    End Sub
+
+End Class
