@@ -174,6 +174,29 @@ Partial Public Class Engine
     End Sub
 
     ''' <summary>
+    ''' Whether the folder's files can be listed.
+    ''' </summary>
+    Public Function AccessFiles(ByVal strFolder As Object) As Boolean
+        Try
+            My.Computer.FileSystem.GetFiles(strFolder & If(InStr(strFolder, "\") = 0, "\", ""))
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The folder row's attributes and dates, as GetFileAttributes gives them for a file.
+    ''' </summary>
+    Public Sub GetFolderAttributes(ByVal strFolder As Object)
+        Dim diCurrentFolder As New DirectoryInfo(strFolder & If(InStr(strFolder, "\") = 0, "\", ""))
+        ToAddString(intAddNum, 4) = ConvertAttributes(diCurrentFolder.Attributes)
+        ToAddDates(intAddNum, 0) = diCurrentFolder.CreationTime
+        ToAddDates(intAddNum, 1) = diCurrentFolder.LastWriteTime
+        ToAddDates(intAddNum, 2) = diCurrentFolder.LastAccessTime
+    End Sub
+
+    ''' <summary>
     ''' Files the shell cannot parse are left without metadata.
     ''' </summary>
     Public Sub GetMetaData(ByVal strCurrentFile As Object)

@@ -120,6 +120,30 @@ Partial Public Class Engine
         End Select
     End Sub
 
+    Public Sub ImportHeadings(props As Object)
+    End Sub
+
+    Public Sub GetMetaDataDocument()
+    End Sub
+
+    Public Sub GetMetaDataImage()
+    End Sub
+
+    Public Sub GetMetaDataPhoto()
+    End Sub
+
+    Public Sub GetMetaDataAudio()
+    End Sub
+
+    Public Sub GetMetaDataMusic()
+    End Sub
+
+    Public Sub GetMetaDataVideo()
+    End Sub
+
+    Public Sub GetMetaDataMedia()
+    End Sub
+
     ''' <summary>
     ''' Multi-valued properties become one string joined by "; ", for example {"A","B"} gives "A;
     ''' B". The output is cleared first, so a null property leaves "" rather than the previous row's
