@@ -121,10 +121,62 @@ Partial Public Class Engine
     End Sub
 
     Public Sub ImportHeadings(props As Object)
+        On Error Resume Next
+        ' Each metadata column takes the display name of the shell property of its name, in its
+        ' group ("Date Created2" of Document is Document.DateCreated), else the FP text of its name.
+        ' A column with no such property (the Outlook ones) keeps an empty display name.
+        Dim objGroup As Object
+        Dim strName As String
+        Dim strDisplayName As String
+        For c = 13 To dt.Columns.Count - 1
+            strName = Replace(dt.Columns(c).ColumnName, " ", "")
+            strDisplayName = ""
+            objGroup = props
+            Select Case dt.Columns(c).ExtendedProperties("MetadataType")
+                Case "System"
+                Case "PhotoGPS"
+                    objGroup = props.GPS
+                Case Else
+                    objGroup = CallByName(props, dt.Columns(c).ExtendedProperties("MetadataType"), CallType.Get)
+            End Select
+            strDisplayName = CallByName(objGroup, strName.TrimEnd("0123456789".ToCharArray()), CallType.Get).Description.DisplayName
+            ImportHeading(dt.Columns(c).ColumnName, strDisplayName, My.Resources.FP.ResourceManager.GetString(strName, My.Resources.FP.Culture))
+        Next
     End Sub
 
     Public Sub GetMetaDataDocument()
+        On Error Resume Next
+        If startDocumentCommon <> 0 Then
+            ToAddMetadataString(intAddNum, startDocumentCommon + 0) = NotZero(MetaDataFile2.Document.ByteCount.value)
+            ToAddMetadataString(intAddNum, startDocumentCommon + 1) = NotZero(MetaDataFile2.Document.CharacterCount.value)
+            ToAddMetadataString(intAddNum, startDocumentCommon + 2) = ConvertDate(MetaDataFile2.Document.DateCreated.value)
+            ToAddMetadataString(intAddNum, startDocumentCommon + 3) = ConvertDate(MetaDataFile2.Document.DatePrinted.value)
+            ToAddMetadataString(intAddNum, startDocumentCommon + 4) = ConvertDate(MetaDataFile2.Document.DateSaved.value)
+            ToAddMetadataString(intAddNum, startDocumentCommon + 5) = NotZero(MetaDataFile2.Document.LastAuthor.value)
+            ToAddMetadataString(intAddNum, startDocumentCommon + 6) = NotZero(MetaDataFile2.Document.LineCount.value)
+            ToAddMetadataString(intAddNum, startDocumentCommon + 7) = NotZero(MetaDataFile2.Document.PageCount.value)
+            ToAddMetadataString(intAddNum, startDocumentCommon + 8) = NotZero(MetaDataFile2.Document.ParagraphCount.value)
+            ToAddMetadataString(intAddNum, startDocumentCommon + 9) = NotZero(MetaDataFile2.Document.WordCount.value)
+        End If
+        If startDocumentLessCommon <> 0 Then
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 0) = NotZero(MetaDataFile2.Document.ClientID.value)
+            AddValueAsObject(ToAddMetadataString(intAddNum, startDocumentLessCommon + 1), MetaDataFile2.Document.Contributor.valueasobject)
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 2) = NotZero(MetaDataFile2.Document.Division.value)
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 3) = NotZero(MetaDataFile2.Document.DocumentID.value)
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 4) = NotZero(MetaDataFile2.Document.HiddenSlideCount.value)
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 5) = NotZero(MetaDataFile2.Document.Manager.value)
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 6) = NotZero(MetaDataFile2.Document.MultimediaClipCount.value)
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 7) = NotZero(MetaDataFile2.Document.NoteCount.value)
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 8) = NotZero(MetaDataFile2.Document.PresentationFormat.value)
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 9) = NotZero(MetaDataFile2.Document.RevisionNumber.value)
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 10) = NotZero(MetaDataFile2.Document.Security.value)
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 11) = NotZero(MetaDataFile2.Document.SlideCount.value)
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 12) = NotZero(MetaDataFile2.Document.Template.value)
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 13) = ConvertTime(MetaDataFile2.Document.TotalEditingTime.value)
+            ToAddMetadataString(intAddNum, startDocumentLessCommon + 14) = NotZero(MetaDataFile2.Document.Version.value)
+        End If
     End Sub
+
 
     Public Sub GetMetaDataImage()
     End Sub
