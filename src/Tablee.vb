@@ -44,13 +44,22 @@ Public Class Tablee
 
     Private Sub OpenCell(sender As Object, e As DataGridViewCellEventArgs)
         If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
-        Dim strPath As String = DataGridView1.Rows(e.RowIndex).Cells("Folder and File Name").Value.ToString()
+        Dim strPath As String = DataGridView1.Rows(e.RowIndex).Cells("Folder and File Name").Value.ToString().Replace("\"c, IO.Path.DirectorySeparatorChar)
         Select Case DataGridView1.Columns(e.ColumnIndex).Name
             Case "Open"
-                Process.Start(strPath)
+                OpenWithDefault(strPath)
             Case "Folder"
-                Process.Start(IO.Path.GetDirectoryName(strPath))
+                OpenWithDefault(IO.Path.GetDirectoryName(strPath))
         End Select
+    End Sub
+
+    ''' <summary>The system's default handler: Mono on Unix opens only programs itself, so xdg-open there.</summary>
+    Private Shared Sub OpenWithDefault(strPath As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & strPath & """")
+        Else
+            Process.Start(strPath)
+        End If
     End Sub
 
 End Class
