@@ -31,6 +31,11 @@ Public Module Behind
 
     ''' <summary>Catalogues the folder with the groups ticked and returns the Engine; its table is Engine.dt.</summary>
     Public Function Catalogue(folder As String, ParamArray groups As String()) As Engine
+        Return Catalogue(Nothing, folder, groups)
+    End Function
+
+    ''' <summary>The same, with a step that runs on the Engine just before the scan.</summary>
+    Public Function Catalogue(beforeScan As Action(Of Engine), folder As String, ParamArray groups As String()) As Engine
         Engine.dt = New DataTable
         Dim e As New Engine
         For Each group In groups
@@ -65,6 +70,7 @@ Public Module Behind
         Field("lngRowVirtual").SetValue(e, 5L)
         e.AddTitles()
         Field("blnAddTitles").SetValue(e, False)
+        beforeScan?.Invoke(e)
         e.HandleFolder(folder, 0)
         Field("FileCountOffset").SetValue(e, -2)
         Field("blnTheEnd").SetValue(e, True)

@@ -34,4 +34,28 @@ Public Class CatalogueTests
         Assert.Equal(3, e.FolderCount)
     End Sub
 
+    <Fact>
+    Public Sub ReportsProgressAndStopsOnCancelOrClose()
+        Dim root = NewFolder()
+        For Each name In {"a.txt", "b.txt", "c.txt"}
+            File.WriteAllText(Path.Combine(root, name), "x")
+        Next
+        Directory.CreateDirectory(Path.Combine(root, "sub"))
+        Dim reports As New List(Of String)
+        Dim Listen = Sub(e As Engine) AddHandler e.ProgressChanged, Sub(s) reports.Add(s.FileCount & " " & s.FolderCount & " " & s.CurrentPath & " " & s.ShouldClose)
+
+        Catalogue(Listen, root)
+        Assert.Equal("3 2 Finished. False", reports.Last())
+
+        ' Cancel stops the scan after the file in hand, and skips the subfolders.
+        Catalogue(Sub(e) e.Cancel(), root)
+        Assert.Equal({"\", "a.txt"}, Engine.dt.Rows.Cast(Of DataRow)().Select(Function(r) r("Folder or File Name")))
+
+        ' Closed ends the run and tells the listeners to close.
+        Dim closing = Catalogue(Listen, root)
+        closing.Closed()
+        Assert.True(closing.ShouldClose)
+        Assert.Equal("3 2 Finished. True", reports.Last())
+    End Sub
+
 End Class
