@@ -133,15 +133,119 @@ Partial Public Class Engine
     End Sub
 
     Public Sub GetMetaDataAudio()
+        On Error Resume Next
+        If startAudio <> 0 Then
+            ToAddMetadataString(intAddNum, startAudio + 0) = NotZero(MetaDataFile2.Audio.ChannelCount.Value)
+            ToAddMetadataString(intAddNum, startAudio + 1) = NotZero(MetaDataFile2.Audio.Compression.Value)
+            ToAddMetadataString(intAddNum, startAudio + 2) = NotZero(MetaDataFile2.Audio.EncodingBitrate.Value)
+            ToAddMetadataString(intAddNum, startAudio + 3) = NotZero(MetaDataFile2.Audio.Format.Value)
+            ToAddMetadataString(intAddNum, startAudio + 4) = NotZero(MetaDataFile2.Audio.IsVariableBitRate.Value)
+            ToAddMetadataString(intAddNum, startAudio + 5) = NotZero(MetaDataFile2.Audio.PeakValue.Value)
+            ToAddMetadataString(intAddNum, startAudio + 6) = NotZero(MetaDataFile2.Audio.SampleRate.Value)
+            ToAddMetadataString(intAddNum, startAudio + 7) = NotZero(MetaDataFile2.Audio.SampleSize.Value)
+            ToAddMetadataString(intAddNum, startAudio + 8) = NotZero(MetaDataFile2.Audio.StreamName.Value)
+            ToAddMetadataString(intAddNum, startAudio + 9) = NotZero(MetaDataFile2.Audio.StreamNumber.Value)
+        End If
     End Sub
 
     Public Sub GetMetaDataMusic()
+        On Error Resume Next
+        If startMusic <> 0 Then
+            ToAddMetadataString(intAddNum, startMusic + 0) = NotZero(MetaDataFile2.Music.AlbumArtist.Value)
+            ToAddMetadataString(intAddNum, startMusic + 1) = NotZero(MetaDataFile2.Music.AlbumID.Value)
+            ToAddMetadataString(intAddNum, startMusic + 2) = NotZero(MetaDataFile2.Music.AlbumTitle.Value)
+            AddValueAsObject(ToAddMetadataString(intAddNum, startMusic + 3), MetaDataFile2.Music.Artist.ValueAsObject)
+            ToAddMetadataString(intAddNum, startMusic + 4) = NotZero(MetaDataFile2.Music.BeatsPerMinute.Value)
+            AddValueAsObject(ToAddMetadataString(intAddNum, startMusic + 5), MetaDataFile2.Music.Composer.ValueAsObject)
+            AddValueAsObject(ToAddMetadataString(intAddNum, startMusic + 6), MetaDataFile2.Music.Conductor.ValueAsObject)
+            ToAddMetadataString(intAddNum, startMusic + 7) = NotZero(MetaDataFile2.Music.ContentGroupDescription.Value)
+            ToAddMetadataString(intAddNum, startMusic + 8) = NotZero(MetaDataFile2.Music.DisplayArtist.Value)
+            AddValueAsObject(ToAddMetadataString(intAddNum, startMusic + 9), MetaDataFile2.Music.Genre.ValueAsObject)
+            ToAddMetadataString(intAddNum, startMusic + 10) = NotZero(MetaDataFile2.Music.InitialKey.Value)
+            ToAddMetadataString(intAddNum, startMusic + 11) = NotZero(MetaDataFile2.Music.IsCompilation.Value)
+            ToAddMetadataString(intAddNum, startMusic + 12) = NotZero(MetaDataFile2.Music.Lyrics.Value)
+            ToAddMetadataString(intAddNum, startMusic + 13) = NotZero(MetaDataFile2.Music.Mood.Value)
+            ToAddMetadataString(intAddNum, startMusic + 14) = NotZero(MetaDataFile2.Music.PartOfSet.Value)
+            ToAddMetadataString(intAddNum, startMusic + 15) = NotZero(MetaDataFile2.Music.Period.Value)
+            ToAddMetadataString(intAddNum, startMusic + 16) = NotZero(MetaDataFile2.Music.SynchronizedLyrics.Value)
+            ToAddMetadataString(intAddNum, startMusic + 17) = NotZero(MetaDataFile2.Music.TrackNumber.Value)
+        End If
     End Sub
 
     Public Sub GetMetaDataVideo()
+        On Error Resume Next
+        If startVideo <> 0 Then
+            ToAddMetadataString(intAddNum, startVideo + 0) = NotZero(MetaDataFile2.Video.Compression.Value)
+            AddValueAsObject(ToAddMetadataString(intAddNum, startVideo + 1), MetaDataFile2.Video.Director.ValueAsObject)
+            ToAddMetadataString(intAddNum, startVideo + 2) = NotZero(MetaDataFile2.Video.EncodingBitrate.Value)
+            ToAddMetadataString(intAddNum, startVideo + 3) = NotZero(MetaDataFile2.Video.FourCC.Value)
+            ToAddMetadataString(intAddNum, startVideo + 4) = NotZero(MetaDataFile2.Video.FrameHeight.Value)
+            ToAddMetadataString(intAddNum, startVideo + 5) = NotZero(MetaDataFile2.Video.FrameRate.Value)
+            ToAddMetadataString(intAddNum, startVideo + 6) = NotZero(MetaDataFile2.Video.FrameWidth.Value)
+            ToAddMetadataString(intAddNum, startVideo + 7) = NotZero(MetaDataFile2.Video.HorizontalAspectRatio.Value)
+            ToAddMetadataString(intAddNum, startVideo + 8) = NotZero(MetaDataFile2.Video.SampleSize.Value)
+            ToAddMetadataString(intAddNum, startVideo + 9) = NotZero(MetaDataFile2.Video.StreamName.Value)
+            ToAddMetadataString(intAddNum, startVideo + 10) = NotZero(MetaDataFile2.Video.StreamNumber.Value)
+            ToAddMetadataString(intAddNum, startVideo + 11) = NotZero(MetaDataFile2.Video.TotalBitrate.Value)
+            ToAddMetadataString(intAddNum, startVideo + 12) = NotZero(MetaDataFile2.Video.TranscodedForSync.Value)
+            ToAddMetadataString(intAddNum, startVideo + 13) = NotZero(MetaDataFile2.Video.VerticalAspectRatio.Value)
+        End If
+        If startRecordedTV <> 0 Then
+            ToAddMetadataString(intAddNum, startRecordedTV + 0) = NotZero(MetaDataFile2.RecordedTV.ChannelNumber.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 1) = NotZero(MetaDataFile2.RecordedTV.Credits.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 2) = ConvertDate(MetaDataFile2.RecordedTV.DateContentExpires.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 3) = NotZero(MetaDataFile2.RecordedTV.EpisodeName.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 4) = NotZero(MetaDataFile2.RecordedTV.IsATSCContent.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 5) = NotZero(MetaDataFile2.RecordedTV.IsClosedCaptioningAvailable.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 6) = NotZero(MetaDataFile2.RecordedTV.IsDTVContent.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 7) = NotZero(MetaDataFile2.RecordedTV.IsHDContent.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 8) = NotZero(MetaDataFile2.RecordedTV.IsRepeatBroadcast.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 9) = NotZero(MetaDataFile2.RecordedTV.IsSAP.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 10) = NotZero(MetaDataFile2.RecordedTV.NetworkAffiliation.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 11) = ConvertDate(MetaDataFile2.RecordedTV.OriginalBroadcastDate.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 12) = NotZero(MetaDataFile2.RecordedTV.ProgramDescription.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 13) = ConvertDate(MetaDataFile2.RecordedTV.RecordingTime.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 14) = NotZero(MetaDataFile2.RecordedTV.StationCallSign.Value)
+            ToAddMetadataString(intAddNum, startRecordedTV + 15) = NotZero(MetaDataFile2.RecordedTV.StationName.Value)
+        End If
     End Sub
 
     Public Sub GetMetaDataMedia()
+        On Error Resume Next
+        If startMedia <> 0 Then
+            ToAddMetadataString(intAddNum, startMedia + 0) = NotZero(MetaDataFile2.Media.AuthorUrl.Value)
+            ToAddMetadataString(intAddNum, startMedia + 1) = NotZero(MetaDataFile2.Media.AverageLevel.Value)
+            ToAddMetadataString(intAddNum, startMedia + 2) = NotZero(MetaDataFile2.Media.ClassPrimaryID.Value)
+            ToAddMetadataString(intAddNum, startMedia + 3) = NotZero(MetaDataFile2.Media.ClassSecondaryID.Value)
+            ToAddMetadataString(intAddNum, startMedia + 4) = NotZero(MetaDataFile2.Media.CollectionGroupID.Value)
+            ToAddMetadataString(intAddNum, startMedia + 5) = NotZero(MetaDataFile2.Media.CollectionID.Value)
+            ToAddMetadataString(intAddNum, startMedia + 6) = NotZero(MetaDataFile2.Media.ContentDistributor.Value)
+            ToAddMetadataString(intAddNum, startMedia + 7) = NotZero(MetaDataFile2.Media.ContentID.Value)
+            ToAddMetadataString(intAddNum, startMedia + 8) = NotZero(MetaDataFile2.Media.CreatorApplication.Value)
+            ToAddMetadataString(intAddNum, startMedia + 9) = NotZero(MetaDataFile2.Media.CreatorApplicationVersion.Value)
+            ToAddMetadataString(intAddNum, startMedia + 10) = ConvertDate(MetaDataFile2.Media.DateEncoded.Value)
+            ToAddMetadataString(intAddNum, startMedia + 11) = ConvertDate(MetaDataFile2.Media.DateReleased.Value)
+            ToAddMetadataString(intAddNum, startMedia + 12) = ConvertTime(MetaDataFile2.Media.Duration.Value)
+            ToAddMetadataString(intAddNum, startMedia + 13) = NotZero(MetaDataFile2.Media.DVDID.Value)
+            ToAddMetadataString(intAddNum, startMedia + 14) = NotZero(MetaDataFile2.Media.EncodedBy.Value)
+            ToAddMetadataString(intAddNum, startMedia + 15) = NotZero(MetaDataFile2.Media.EncodingSettings.Value)
+            ToAddMetadataString(intAddNum, startMedia + 16) = NotZero(MetaDataFile2.Media.FrameCount.Value)
+            ToAddMetadataString(intAddNum, startMedia + 17) = NotZero(MetaDataFile2.Media.MCDI.Value)
+            ToAddMetadataString(intAddNum, startMedia + 18) = NotZero(MetaDataFile2.Media.MetadataContentProvider.Value)
+            AddValueAsObject(ToAddMetadataString(intAddNum, startMedia + 19), MetaDataFile2.Media.Producer.ValueAsObject)
+            ToAddMetadataString(intAddNum, startMedia + 20) = NotZero(MetaDataFile2.Media.PromotionUrl.Value)
+            ToAddMetadataString(intAddNum, startMedia + 21) = NotZero(MetaDataFile2.Media.ProtectionType.Value)
+            ToAddMetadataString(intAddNum, startMedia + 22) = NotZero(MetaDataFile2.Media.ProviderRating.Value)
+            ToAddMetadataString(intAddNum, startMedia + 23) = NotZero(MetaDataFile2.Media.ProviderStyle.Value)
+            ToAddMetadataString(intAddNum, startMedia + 24) = NotZero(MetaDataFile2.Media.Publisher.Value)
+            ToAddMetadataString(intAddNum, startMedia + 25) = NotZero(MetaDataFile2.Media.SubscriptionContentId.Value)
+            ToAddMetadataString(intAddNum, startMedia + 26) = NotZero(MetaDataFile2.Media.SubTitle.Value)
+            ToAddMetadataString(intAddNum, startMedia + 27) = NotZero(MetaDataFile2.Media.UniqueFileIdentifier.Value)
+            ToAddMetadataString(intAddNum, startMedia + 28) = NotZero(MetaDataFile2.Media.UserNoAutoInfo.Value)
+            ToAddMetadataString(intAddNum, startMedia + 29) = NotZero(MetaDataFile2.Media.UserWebUrl.Value)
+            AddValueAsObject(ToAddMetadataString(intAddNum, startMedia + 30), MetaDataFile2.Media.Writer.ValueAsObject)
+            ToAddMetadataString(intAddNum, startMedia + 31) = NotZero(MetaDataFile2.Media.Year.Value)
+        End If
     End Sub
 
     ''' <summary>
