@@ -616,12 +616,9 @@ Partial Public Class Engine
             AddTitle(StartMeta, StartEmailCommon + 2, "Received By Email Address", xlCentre, "0", FontName, FontSize, "EmailCommon")
             AddTitle(StartMeta, StartEmailCommon + 3, "Display Bcc", xlCentre, "0", FontName, FontSize, "EmailCommon")
             AddTitle(StartMeta, StartEmailCommon + 4, "Display Cc", xlCentre, "0", FontName, FontSize, "EmailCommon")
-            ' This group's offsets run 0 to 4, then 6 and 7, with offset 5 given to Recipients in
-            ' the last call. Recipients therefore heads the column between Display Cc and Sender
-            ' Email Address. A new column here takes offset 8.
+            AddTitle(StartMeta, StartEmailCommon + 5, "Recipients", xlCentre, "0", FontName, FontSize, "EmailCommon")
             AddTitle(StartMeta, StartEmailCommon + 6, "Sender Email Address", xlCentre, "0", FontName, FontSize, "EmailCommon")
             AddTitle(StartMeta, StartEmailCommon + 7, "Sent Representing Name", xlCentre, "0", FontName, FontSize, "EmailCommon")
-            AddTitle(StartMeta, StartEmailCommon + 5, "Recipients", xlCentre, "0", FontName, FontSize, "EmailCommon")
         End If
 
         'email less common properties
