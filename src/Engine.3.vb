@@ -178,7 +178,8 @@ Partial Public Class Engine
     ''' </summary>
     Public Function AccessFiles(ByVal strFolder As Object) As Boolean
         Try
-            My.Computer.FileSystem.GetFiles(strFolder & If(InStr(strFolder, "\") = 0, "\", ""))
+            ' Opening the listing is enough to find out; HandleFolder then reads it whole.
+            Directory.EnumerateFiles(strFolder & If(InStr(strFolder, "\") = 0, "\", "")).Any()
             Return True
         Catch ex As Exception
             Return False

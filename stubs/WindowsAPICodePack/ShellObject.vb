@@ -78,10 +78,8 @@ Namespace Microsoft.WindowsAPICodePack.Shell
 
         Public Overrides Function TryGetMember(binder As GetMemberBinder, ByRef result As Object) As Boolean
             If Group = "" AndAlso Readers.ContainsKey(binder.Name) Then
-                If Not Values.ContainsKey(binder.Name & ".") Then
-                    Values(binder.Name & ".") = Nothing
-                    Readers(binder.Name)(Path, Values)
-                End If
+                ' Each reader's AddNames marks its groups as read.
+                If Not Values.ContainsKey(binder.Name & ".") Then Readers(binder.Name)(Path, Values)
                 result = New PropertyTable(Path, binder.Name & ".", Values)
                 Return True
             End If
