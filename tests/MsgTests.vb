@@ -54,11 +54,13 @@ Public Class MsgTests
         Assert.StartsWith("figures.csv (", mail("Attachments' Names"))
         Assert.Equal("High", mail("Priority"))
         Assert.Equal("See the figures.", mail("Body"))
+        Assert.Equal({"", "", "Normal"}, {"Flag Status", "Gender", "Sensitivity"}.Select(Function(c) If(IsDBNull(mail(c)), "", mail(c))))
 
         Dim meeting = rows("b meeting.msg")
         Assert.Equal(#3/4/2024 10:00:00 AM#, meeting("Appointment Start Time"))
         Assert.Equal(#3/4/2024 11:30:00 AM#, meeting("Appointment End Time"))
         Assert.Equal("Room 4", meeting("Location"))
+        Assert.Equal("", If(IsDBNull(meeting("Busy Status")), "", meeting("Busy Status")))
 
         Dim contact = rows("c contact.msg")
         Assert.Equal("Eve", contact("Given Name"))

@@ -2,7 +2,7 @@
 ' here. It hands on to MsgReader: each member the Engine reads is taken from MsgReader's
 ' Storage.Message (its Appointment, Contact, Task, Log, Recipients and Attachments) or, where that
 ' has no typed member, from MsgReader's raw MAPI property read. A member the file does not hold is
-' Nothing.
+' Nothing, or for a coded one the code its mapper shows blank.
 Imports MsgReader.Outlook
 
 Namespace Independentsoft.Msg
@@ -205,8 +205,9 @@ Namespace Independentsoft.Msg
             On Error Resume Next
             ' Raw reads take the property id in hex. Ids from 8000 up are named properties, given by
             ' their LID (or string name), which MsgReader maps to the file's own ids.
-            ' Coded values go through Code with a table from MAPI's numbering to the one the
-            ' Engine's str... mappers expect (no table: the same numbering).
+            ' Coded values go through Code with the code their str... mapper blanks (Normal for
+            ' Sensitivity, as MAPI reads a missing one) and a table from MAPI's numbering to the one
+            ' the mapper expects (no table: the same numbering).
             _ActualWork = M.Task?.ActualEffort?.TotalMinutes
             _AppointmentEndTime = Value(M.Appointment?.End)
             _AppointmentMessageClass = Read(M, "0024")
@@ -232,7 +233,7 @@ Namespace Independentsoft.Msg
             _BusinessHomePage = M.Contact?.BusinessHomePage
             _BusinessPhone = M.Contact?.BusinessTelephoneNumber
             _BusinessPhone2 = M.Contact?.BusinessTelephoneNumber2
-            _BusyStatus = Code(Read(M, "8205"))
+            _BusyStatus = Code(Read(M, "8205"), 4)
             _CallbackPhone = M.Contact?.CallbackTelephoneNumber
             _CarPhone = M.Contact?.CarTelephoneNumber
             _Categories = M.Categories
@@ -273,13 +274,13 @@ Namespace Independentsoft.Msg
             _Email3Type = Read(M, "80A2")
             _FileAs = Read(M, "8005")
             _FlagDueBy = Read(M, "0030")
-            _FlagIcon = Code(Read(M, "1095"))
+            _FlagIcon = Code(Read(M, "1095"), 0)
             ' MAPI: 0 none, 1 complete, 2 flagged. MsgReader makes its Flag only when the flag has
             ' request text, so the raw id is read.
-            _FlagStatus = Code(Read(M, "1090"), 2, 0, 1)
+            _FlagStatus = Code(Read(M, "1090"), 2, 2, 0, 1)
             _FtpSite = Read(M, "3A4C")
             ' MAPI: 0 unspecified, 1 female, 2 male.
-            _Gender = Code(Read(M, "3A4D"), 2, 0, 1)
+            _Gender = Code(Read(M, "3A4D"), 2, 2, 0, 1)
             _Generation = M.Contact?.Generation
             _GivenName = M.Contact?.GivenName
             _GovernmentId = Read(M, "3A07")
@@ -323,7 +324,7 @@ Namespace Independentsoft.Msg
             _Location = M.Appointment?.Location
             _ManagerName = Read(M, "3A4E")
             ' MAPI keeps flags: 1 meeting, 2 received, 4 cancelled.
-            _MeetingStatus = Code(Read(M, "8217"), 0, 1, 2, 2, 4, 4, 3, 3)
+            _MeetingStatus = Code(Read(M, "8217"), 5, 0, 1, 2, 2, 4, 4, 3, 3)
             _MessageClass = Read(M, "001A")
             _MessageCodePage = Read(M, "3FFD")
             _MessageDeliveryTime = Value(M.ReceivedOn)
@@ -331,7 +332,7 @@ Namespace Independentsoft.Msg
             _Mileage = Read(M, "8534")
             _Nickname = Read(M, "3A4F")
             _NormalizedSubject = M.SubjectNormalized
-            _NoteColor = Code(Read(M, "8B00"))
+            _NoteColor = Code(Read(M, "8B00"), 5)
             _NoteHeight = Read(M, "8B03")
             _NoteLeft = Read(M, "8B04")
             _NoteTop = Read(M, "8B05")
@@ -352,7 +353,7 @@ Namespace Independentsoft.Msg
             _PersonalHomePage = Read(M, "3A50")
             _PrimaryFax = M.Contact?.PrimaryFaxNumber
             _PrimaryPhone = M.Contact?.PrimaryTelephoneNumber
-            _Priority = Code(M.Importance)
+            _Priority = Code(M.Importance, 3)
             _Profession = M.Contact?.Profession
             _ProviderSubmitTime = Read(M, "0048")
             _RadioPhone = M.Contact?.RadioTelephoneNumber
@@ -380,14 +381,14 @@ Namespace Independentsoft.Msg
             _ReportText = Read(M, "1001")
             _ReportTime = Read(M, "0032")
             ' MAPI: 0 none, 1 organised, 2 tentative, 3 accepted, 4 declined, 5 not responded.
-            _ResponseStatus = Code(Read(M, "8218"), 5, 0, 1, 2, 3, 4)
+            _ResponseStatus = Code(Read(M, "8218"), 5, 5, 0, 1, 2, 3, 4)
             ' MAPI: 0 none, 1 home, 2 work, 3 other.
-            _SelectedMailingAddress = Code(Read(M, "8022"), 3, 1, 0, 2)
+            _SelectedMailingAddress = Code(Read(M, "8022"), 3, 3, 1, 0, 2)
             _SenderAddressType = Read(M, "0C1E")
             _SenderEmailAddress = M.Sender?.Email
             _SenderName = M.Sender?.DisplayName
             ' MAPI: 0 normal, 1 personal, 2 private, 3 confidential.
-            _Sensitivity = Code(Read(M, "0036"), 3, 0, 1, 2)
+            _Sensitivity = Code(Read(M, "0036"), 3, 3, 0, 1, 2)
             _SentRepresentingAddressType = M.SenderRepresenting?.AddressType
             _SentRepresentingEmailAddress = M.SenderRepresenting?.Email
             _SentRepresentingName = M.SenderRepresenting?.DisplayName
@@ -397,11 +398,11 @@ Namespace Independentsoft.Msg
             _SubjectPrefix = M.SubjectPrefix
             _Surname = M.Contact?.SurName
             ' MAPI: 0 none, 1 no match, 2 own new, 3 own, 4 accepted, 5 declined.
-            _TaskDelegationState = Code(Read(M, "8113"), 5, 0, 1, 2, 3, 4)
+            _TaskDelegationState = Code(Read(M, "8113"), 5, 5, 0, 1, 2, 3, 4)
             _TaskDueDate = Value(M.Task?.DueDate)
-            _TaskOwnership = Code(Read(M, "8129"))
+            _TaskOwnership = Code(Read(M, "8129"), 3)
             _TaskStartDate = Value(M.Task?.StartDate)
-            _TaskStatus = Code(M.Task?.Status)
+            _TaskStatus = Code(M.Task?.Status, 5)
             _Telex = M.Contact?.TelexNumber
             _TimeZone = Read(M, "8234")
             _Title = M.Contact?.Function
@@ -424,9 +425,12 @@ Namespace Independentsoft.Msg
             Return v
         End Function
 
-        ''' <summary>A coded value as an Integer, through the table from MAPI's numbering if given.</summary>
-        Private Shared Function Code(v As Object, ParamArray codes As Integer()) As Object
-            If v Is Nothing Then Return Nothing
+        ''' <summary>
+        ''' A coded value as an Integer, through the table from MAPI's numbering if given; a value
+        ''' the file does not hold as the code given for none.
+        ''' </summary>
+        Private Shared Function Code(v As Object, none As Integer, ParamArray codes As Integer()) As Object
+            If v Is Nothing Then Return none
             If codes.Length = 0 Then Return CInt(v)
             Return codes(CInt(v))
         End Function
