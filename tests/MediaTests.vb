@@ -14,10 +14,11 @@ Public Class MediaTests
         Next
         File.WriteAllText(Path.Combine(root, "broken.mp3"), "not a stream")
 
-        Catalogue(root, "Media", "Audio", "Music", "Video", "RecordedTV")
+        Catalogue(root, "StandardCommon", "StandardAuthors", "Media", "Audio", "Music", "Video", "RecordedTV")
 
         Assert.Equal({"Ann Lee", "Quiet Songs", "Ambient", "3", "2021", "1", "8000", "8000"},
                      Cells("song.mp3", "Artist", "Album Title", "Genre", "Track Number", "Year", "Channel Count", "Sample Rate", "Encoding Bitrate"))
+        Assert.Equal({"Hush", "Ann Lee"}, Cells("song.mp3", "Title", "Authors"))
         Assert.StartsWith("00:00:01.1", Cells("song.mp3", "Duration")(0))
         Assert.Equal({"32", "24", "25000", "25", "00:00:01.0"}, Cells("clip.mp4", "Frame Width", "Frame Height", "Frame Rate", "Frame Count", "Duration"))
         Assert.Equal({"", "", "", ""}, Cells("clip.mp4", "Artist", "Channel Count", "Episode Name", "Date Content Expires"))

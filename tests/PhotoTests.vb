@@ -3,14 +3,17 @@ Public Class PhotoTests
     <Fact>
     Public Sub FillsImagePhotoAndGpsColumnsFromEachPicturesOwnTags()
         Dim root = NewFolder()
-        ' Photo.jpg: 16 x 12, Exif and GPS tags written with exiftool, 23 33 0 S, 46 37 48 W.
+        ' Photo.jpg: 16 x 12, Exif and GPS tags written with exiftool, 23 33 0 S, 46 37 48 W,
+        ' ImageDescription "Harbour at dawn", Artist "Ann Lee; Bo Park".
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "Photo.jpg"), Path.Combine(root, "a.jpg"))
         ' A 1 x 1 GIF, which carries no Exif.
         File.WriteAllBytes(Path.Combine(root, "b.gif"), Convert.FromBase64String("R0lGODlhAQABAIAAAP///wAAACH5BAEAAAAALAAAAAABAAEAAAICRAEAOw=="))
 
-        Catalogue(root, "Image", "PhotoCommon", "PhotoLessCommon", "PhotoGPS")
+        Catalogue(root, "StandardCommon", "StandardAuthors", "Image", "PhotoCommon", "PhotoLessCommon", "PhotoGPS")
         Dim photo = Engine.dt.Rows(1), plain = Engine.dt.Rows(2)
 
+        Assert.Equal("Harbour at dawn", photo("Title"))
+        Assert.Equal("Ann Lee; Bo Park", photo("Authors"))
         Assert.Equal("Ixsa", photo("Camera Manufacturer"))
         Assert.Equal("Test Cam 1", photo("Camera Model"))
         Assert.Equal(#5/6/2021 7:08:09 AM#, photo("Date Taken"))
@@ -31,7 +34,7 @@ Public Class PhotoTests
         Assert.Equal("-23.55,-46.63", photo("Google GPS"))
         Assert.Equal("https://maps.google.com/?q=-23.55,-46.63", photo("Open in Google Maps"))
         Assert.Equal("1", plain("Horizontal Size"))
-        For Each strColumn In {"Camera Manufacturer", "Camera Model", "Date Taken", "F Number", "Exposure Time", "I S O Speed", "Focal Length",
+        For Each strColumn In {"Title", "Authors", "Camera Manufacturer", "Camera Model", "Date Taken", "F Number", "Exposure Time", "I S O Speed", "Focal Length",
                                "Latitude", "Latitude Ref", "Longitude", "Decimal Latitude", "Decimal Longitude", "Google GPS", "Open in Google Maps"}
             Assert.True(IsDBNull(plain(strColumn)) OrElse plain(strColumn) = "", strColumn)
         Next

@@ -23,6 +23,9 @@ Namespace Microsoft.WindowsAPICodePack.Shell
                 Using f = TagLib.File.Create(path)
                     Dim tag = f.Tag, props = f.Properties
                     If props.Duration.Ticks <> 0 Then values("Media.Duration") = CULng(props.Duration.Ticks)
+                    ' The shell's own Title and Author of a song or video, Author a list as for documents.
+                    values("Title") = Text(tag.Title)
+                    values("Author") = List(tag.Performers)
                     values("Media.Publisher") = Text(tag.Publisher)
                     values("Media.SubTitle") = Text(tag.Subtitle)
                     values("Media.Year") = Number(tag.Year)

@@ -64,6 +64,11 @@ Namespace Microsoft.WindowsAPICodePack.Shell
             For Each exif In directories.OfType(Of ExifSubIfdDirectory)()
                 If exif.TryGetDateTime(ExifDirectoryBase.TagDateTimeOriginal, moment) Then values("Photo.DateTaken") = moment
             Next
+            ' The shell's own Title and Author of a picture, Author a list as for documents.
+            For Each ifd0 In directories.OfType(Of ExifIfd0Directory)()
+                values("Title") = ifd0.GetString(ExifDirectoryBase.TagImageDescription)
+                values("Author") = ifd0.GetString(ExifDirectoryBase.TagArtist)?.Split(";"c).Select(Function(s) s.Trim()).ToArray()
+            Next
             For Each gps In directories.OfType(Of GpsDirectory)()
                 If gps.TryGetGpsDate(moment) Then values("GPS.Date") = moment
             Next

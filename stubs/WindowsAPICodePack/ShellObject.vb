@@ -127,6 +127,8 @@ Namespace Microsoft.WindowsAPICodePack.Shell
                 Case 2
                     ReadPicture(path, values)
                     If values("Photo.DateTaken") IsNot Nothing Then values("ItemDate") = values("Photo.DateTaken")
+                Case 3, 4
+                    ReadMedia(path, values)
                 Case 6
                     ReadOffice(path, values)
                     If values("Document.DateCreated") IsNot Nothing Then values("ItemDate") = values("Document.DateCreated")
