@@ -9,7 +9,7 @@ Public Class PhotoTests
         ' A 1 x 1 GIF, which carries no Exif.
         File.WriteAllBytes(Path.Combine(root, "b.gif"), Convert.FromBase64String("R0lGODlhAQABAIAAAP///wAAACH5BAEAAAAALAAAAAABAAEAAAICRAEAOw=="))
 
-        Catalogue(root, "StandardCommon", "StandardAuthors", "Image", "PhotoCommon", "PhotoLessCommon", "PhotoGPS")
+        Catalogue(root, "StandardCommon", "StandardAuthors", "Image", "PhotoCommon", "PhotoLessCommon", "PhotoGPS", "Music")
         Dim photo = Engine.dt.Rows(1), plain = Engine.dt.Rows(2)
 
         Assert.Equal("Harbour at dawn", photo("Title"))

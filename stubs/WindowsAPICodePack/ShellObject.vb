@@ -78,8 +78,15 @@ Namespace Microsoft.WindowsAPICodePack.Shell
 
         Public Overrides Function TryGetMember(binder As GetMemberBinder, ByRef result As Object) As Boolean
             If Group = "" AndAlso Readers.ContainsKey(binder.Name) Then
-                ' Each reader's AddNames marks its groups as read.
-                If Not Values.ContainsKey(binder.Name & ".") Then Readers(binder.Name)(Path, Values)
+                ' Each reader's AddNames marks its groups as read. A group read here, for a file of
+                ' another kind, keeps the System values that the file's own reader gave.
+                If Not Values.ContainsKey(binder.Name & ".") Then
+                    Dim own = Values.Where(Function(v) Not v.Key.Contains(".")).ToArray()
+                    Readers(binder.Name)(Path, Values)
+                    For Each v In own
+                        Values(v.Key) = v.Value
+                    Next
+                End If
                 result = New PropertyTable(Path, binder.Name & ".", Values)
                 Return True
             End If
