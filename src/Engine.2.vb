@@ -14,7 +14,7 @@ Partial Public Class Engine
         'at the end of the array and going up. Remove only those provided column indices (14 and above), that have not actually contained any data. All other
         'user-seleced indices correspond to lookup union between those metadata (data types) selected by the user and the metadata corresponding to the selected
         'file types in the folder structure, and should not be removed
-        For i As Integer = dt.Columns.Count To 14 Step -1
+        For i As Integer = dt.Columns.Count - 1 To 14 Step -1
             Select Case IsUsed(i)
                 Case True
 

@@ -50,7 +50,7 @@ Partial Public Class Engine
             AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardCategories)), MetaDataFile2.Category.valueasobjecT)
         End If
         If startStandardComments <> 0 Then
-            AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardComments)), MetaDataFile2.Comment.valueasobjecT)
+            ToAddMetadataString(intAddNum, CInt(startStandardComments)) = NotZero(MetaDataFile2.Comment.value)
         End If
         If startStandardTags <> 0 Then
             AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardTags)), MetaDataFile2.Keywords.valueasobjecT)

@@ -194,8 +194,10 @@ Partial Public Class Engine
 
                 Select Case strTitle
 
-                    Case "ID", "Size (bytes)", "Indent"
+                    Case "ID", "Indent"
                         NewCol.DataType = System.Type.GetType("System.Int32")
+                    Case "Size (bytes)"
+                        NewCol.DataType = System.Type.GetType("System.Int64")
                     Case "Created", "Last Accessed", "Last Written"
                         NewCol.DataType = System.Type.GetType("System.DateTime")
                     Case Else

@@ -41,13 +41,11 @@ Partial Public Class Engine
                 Days = myTime / 24 / 60
             End If
             Days *= 24
-            Dim hours As String = Int(Days).ToString("00") & ":"
-            Days -= Int(Days)
-            Days *= 60
-            hours &= Int(Days).ToString("00") & ":"
-            Days -= Int(Days)
-            Days *= 60
-            hours &= Days.ToString("00.0###")
+            ' Seconds, rounded to the four decimals shown, so that 59.99996 carries into the minutes.
+            Days = Math.Round(Days * 3600, 4)
+            Dim hours As String = Int(Days / 3600).ToString("00") & ":"
+            hours &= (Int(Days / 60) Mod 60).ToString("00") & ":"
+            hours &= (Days - Int(Days / 60) * 60).ToString("00.0###")
             Return hours
         Else
             Return ""

@@ -7,8 +7,8 @@ Partial Public Class Engine
     ''' Fills row intAddNum of ToAddMetadataString from the message file strCurrentFile. Fields
     ''' are grouped into column blocks, each starting at its own start index, and a start index
     ''' of zero skips that whole block. Inside a block, a field's column is its start index plus
-    ''' a fixed offset. Which blocks are filled depends on the message class stored at
-    ''' startOutlook + 0.
+    ''' a fixed offset. Which blocks are filled depends on the message's class, whether or not
+    ''' the Outlook block shows it.
     ''' </summary>
     Public Sub GetMetaDataCommunication()
         ' The file is opened before On Error Resume Next takes effect, so an unreadable or
@@ -21,8 +21,6 @@ Partial Public Class Engine
         ' carries on.
         On Error Resume Next
         If startOutlook <> 0 Then
-            ' The message class written here drives every Select Case below, so it must be
-            ' written before them.
             ToAddMetadataString(intAddNum, startOutlook + 0) = NotZero(OL.MessageClass)
             ToAddMetadataString(intAddNum, startOutlook + 1) = NotZero(OL.Subject)
             AddValueAsObject(ToAddMetadataString(intAddNum, startOutlook + 2), OL.Keywords)
@@ -118,7 +116,7 @@ Partial Public Class Engine
             End If
         End If
 
-        Select Case ToAddMetadataString(intAddNum, startOutlook + 0)
+        Select Case OL.MessageClass
             Case "IPM.Appointment", "IPM.Contact", "IPM.Activity", "IPM.Appointment", "IPM.Note", "IPM.Post", "IPM.StickyNote", "IPM.Task" 'NOP out
 
         End Select
@@ -127,7 +125,7 @@ Partial Public Class Engine
         ' block runs for its own message class and for any class not listed in its Case, so an
         ' unrecognized class gets every group. The calendar fields here are therefore filled
         ' for IPM.Appointment and for any unlisted class.
-        Select Case ToAddMetadataString(intAddNum, startOutlook + 0)
+        Select Case OL.MessageClass
             Case "IPM.Contact", "IPM.Activity", "IPM.Note", "IPM.Post", "IPM.StickyNote", "IPM.Task" 'NOP out
             Case Else
                 If startCalendar <> 0 Then
@@ -150,7 +148,7 @@ Partial Public Class Engine
         ' Both contact blocks, common and less common, are filled for IPM.Contact and for any
         ' unlisted class. Each block is still individually skipped when its start index is
         ' zero.
-        Select Case ToAddMetadataString(intAddNum, startOutlook + 0)
+        Select Case OL.MessageClass
             Case "IPM.Appointment", "IPM.Activity", "IPM.Appointment", "IPM.Note", "IPM.Post", "IPM.StickyNote", "IPM.Task" 'NOP out
             Case Else
                 If startContactCommon <> 0 Then
@@ -240,7 +238,7 @@ Partial Public Class Engine
         End Select
 
         ' Journal fields are filled for IPM.Activity and for any unlisted class.
-        Select Case ToAddMetadataString(intAddNum, startOutlook + 0)
+        Select Case OL.MessageClass
             Case "IPM.Appointment", "IPM.Contact", "IPM.Appointment", "IPM.Note", "IPM.Post", "IPM.StickyNote", "IPM.Task" 'NOP out
             Case Else
                 If startJournal <> 0 Then
@@ -253,7 +251,7 @@ Partial Public Class Engine
         End Select
 
         ' Both e-mail blocks are filled for IPM.Note and IPM.Post and for any unlisted class.
-        Select Case ToAddMetadataString(intAddNum, startOutlook + 0)
+        Select Case OL.MessageClass
             Case "IPM.Appointment", "IPM.Contact", "IPM.Activity", "IPM.Appointment", "IPM.StickyNote", "IPM.Task" 'NOP out
 
             Case Else
@@ -311,7 +309,7 @@ Partial Public Class Engine
 
         ' Sticky-note geometry and colour are filled for IPM.StickyNote and for any unlisted
         ' class.
-        Select Case ToAddMetadataString(intAddNum, startOutlook + 0)
+        Select Case OL.MessageClass
             Case "IPM.Appointment", "IPM.Contact", "IPM.Activity", "IPM.Appointment", "IPM.Note", "IPM.Post", "IPM.Task" 'NOP out
             Case Else
                 If startNote <> 0 Then
@@ -324,7 +322,7 @@ Partial Public Class Engine
         End Select
 
         ' Task fields are filled for IPM.Task and for any unlisted class.
-        Select Case ToAddMetadataString(intAddNum, startOutlook + 0)
+        Select Case OL.MessageClass
             Case "IPM.Appointment", "IPM.Contact", "IPM.Activity", "IPM.Appointment", "IPM.Note", "IPM.Post", "IPM.StickyNote" 'NOP out
             Case Else
                 If startTask <> 0 Then

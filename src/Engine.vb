@@ -55,7 +55,7 @@ Partial Public Class Engine
     'do two of each for Numerator ToAdd(0,x) and Denominator ToAdd(1,x) as some properties require 2
 
     Private ToAddString(ToAddMaxRows, ToAddStringMaxCols) As String 'need to set one aside for Title given no way to prevent its inclusion, tested as at April 2011
-    Private ToAddInt(ToAddMaxRows, ToAddIntMaxCols) As Integer
+    Private ToAddInt(ToAddMaxRows, ToAddIntMaxCols) As Long
     Private ToAddLong(ToAddMaxRows, ToAddLongMaxCols) As Long 'no longs as at February 2012
     Private ToAddLongUsed As Boolean = False
     Private ToAddDates(ToAddMaxRows, ToAddDatesMaxCols) As Date

@@ -35,6 +35,18 @@ Public Class CatalogueTests
     End Sub
 
     <Fact>
+    Public Sub KeepsTheSizeOfAFileOverTwoGigabytes()
+        Dim root = NewFolder()
+        Using f = File.Create(Path.Combine(root, "big.bin"))
+            f.SetLength(3221225472L)
+        End Using
+
+        Catalogue(root)
+
+        Assert.Equal(3221225472L, Engine.dt.Rows(1)("Size (bytes)"))
+    End Sub
+
+    <Fact>
     Public Sub ReportsProgressAndStopsOnCancelOrClose()
         Dim root = NewFolder()
         For Each name In {"a.txt", "b.txt", "c.txt"}

@@ -175,8 +175,7 @@ Namespace Microsoft.WindowsAPICodePack.Shell
                 values("ItemParticipants") = If(List("creator"), {}).Concat({Text("lastModifiedBy")}).Where(Function(s) s IsNot Nothing).Distinct().ToArray()
             End If
             values("Category") = List("category")
-            ' The Engine joins Comment as a list, as it does Author and Category.
-            If Text("description") IsNot Nothing Then values("Comment") = {Text("description")}
+            values("Comment") = Text("description")
             values("Keywords") = List("keywords")
             values("Company") = Text("Company")
             values("Document.CharacterCount") = Number("Characters")
