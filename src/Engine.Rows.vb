@@ -51,24 +51,24 @@ Partial Public Class Engine
             blnImport = lngRowVirtual / 200 = Int(lngRowVirtual / 200) And lngRowVirtual > 0
         End If
 
-        ' A row is written only when the Kind slot is filled. Rows without it are still counted in
+        ' A row is written only when the name slot is filled. Rows without it are still counted in
         ' lngRowVirtual, and lngRowActual catches up by intAddNum at the next write.
         If ToAddString(0, 1) <> "" Then
 
             ReDim ToAddAll(dt.Columns.Count - 1)
             ToAddAll(0) = ToAddString(0, 0)
-            ToAddAll(1) = ToAddString(0, 1) 'Kind
+            ToAddAll(1) = ToAddString(0, 1) 'Folder or File Name
             ToAddAll(2) = FP.Open
-            ToAddAll(3) = ToAddString(0, 3) 'Title
-            ToAddAll(4) = ToAddString(0, 4) 'Display
-            ToAddAll(5) = ToAddString(0, 5) 'Author
-            ToAddAll(6) = ToAddString(0, 6) 'Tags
+            ToAddAll(3) = ToAddString(0, 3) 'File Type
+            ToAddAll(4) = ToAddString(0, 4) 'Attributes
+            ToAddAll(5) = ToAddString(0, 5) 'Folder and File Name
+            ToAddAll(6) = ToAddString(0, 6) 'Path from Root
             ToAddAll(7) = ToAddInt(0, 0) 'Size
-            ToAddAll(8) = ToAddInt(0, 1) 'Playlength
+            ToAddAll(8) = ToAddInt(0, 1) 'Indent
             ToAddAll(9) = ToAddDates(0, 0) 'Created
-            ToAddAll(10) = ToAddDates(0, 1) 'Lastaccessed
-            ToAddAll(lenCalendar) = ToAddDates(0, 2) 'Lastwritten
-            ToAddAll(lenPhotoCommon) = FP.Open
+            ToAddAll(10) = ToAddDates(0, 1) 'Last Written
+            ToAddAll(11) = ToAddDates(0, 2) 'Last Accessed
+            ToAddAll(12) = FP.Open
 
 
             ' Fills metadata columns from index 13 on. With 20 table columns, c runs 0 to 6 and

@@ -213,7 +213,7 @@ Partial Public Class Engine
             FontSize = 10 '- To be changed if smaller font is needed
 
             'Set the headings font size
-            HeadingsFontSize = lenPhotoCommon
+            HeadingsFontSize = 12
 
             'Set the Headings background color index
             HeadingsBackgroundColorIndex = 8
@@ -358,7 +358,7 @@ Partial Public Class Engine
             If Left(Args, 2) = "::" And Right(Args, 10) = "library-ms" Then
                 If Right(Args, 20) = "Documents.library-ms" Then
                     Args = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
-                ElseIf Right(Args, lenRecordedTV) = "Music.library-ms" Then
+                ElseIf Right(Args, 16) = "Music.library-ms" Then
                     Args = Environment.GetFolderPath(Environment.SpecialFolder.MyMusic)
                 ElseIf Right(Args, 19) = "Pictures.library-ms" Then
                     Args = Environment.GetFolderPath(Environment.SpecialFolder.MyPictures)

@@ -37,8 +37,8 @@ Partial Public Class Engine
         ' indent.
         AddTitle(0, 9, "Indent", xlCentre, "#,##0;;", FontName, FontSize, "Standard")
         AddTitle(0, 10, "Created", xlCentre, "G", FontName, FontSize, "Standard")
-        AddTitle(0, LenCalendar, "Last Written", xlCentre, "G", FontName, FontSize, "Standard")
-        AddTitle(0, LenPhotoCommon, "Last Accessed", xlCentre, "G", FontName, FontSize, "Standard")
+        AddTitle(0, 11, "Last Written", xlCentre, "G", FontName, FontSize, "Standard")
+        AddTitle(0, 12, "Last Accessed", xlCentre, "G", FontName, FontSize, "Standard")
         AddTitle(0, 13, "Folder", xlCentre, "#,##0", FontName, FontSize, "Standard")
         'Note in the PkeyCodeNames array "System_Slv_" is removed from some of these titles as need shortening to below 31 characters
 
