@@ -98,13 +98,13 @@ Partial Public Class Engine
 
             ' Clears the buffers so the next row does not inherit values from this one. Only index
             ' 0 of each buffer is read.
-            ReDim ToAddString(1, 6)
-            ReDim ToAddDates(1, 2)
-            ReDim ToAddInt(1, 1)
+            ReDim ToAddString(ToAddMaxRows, ToAddStringMaxCols)
+            ReDim ToAddDates(ToAddMaxRows, ToAddDatesMaxCols)
+            ReDim ToAddInt(ToAddMaxRows, ToAddIntMaxCols)
 
-            ReDim ToAddMetadataString(1, ToAddMetaDataStringMaxCols)
-            ReDim ToAddMetadataDates(1, 2)
-            ReDim ToAddMetadataInt(1, 1)
+            ReDim ToAddMetadataString(ToAddMaxRows, ToAddMetaDataStringMaxCols)
+            ReDim ToAddMetadataDates(ToAddMaxRows, ToAddMetaDataDatesMaxCols)
+            ReDim ToAddMetadataInt(ToAddMaxRows, ToAddMetaDataIntMaxCols)
 
         End If
 

@@ -250,19 +250,19 @@ Partial Public Class Engine
                 ' The order of these AddStart calls is the column order; moving or inserting one
                 ' shifts the start of every later group.
                 Me.AddStart(StandardCommon, startStandardCommon, lenStandardCommon)
-                Me.AddStart(StandardAuthors, startStandardAuthors, 1)
-                Me.AddStart(StandardCategories, startStandardCategories, 1)
-                Me.AddStart(StandardComments, startStandardComments, 1)
-                Me.AddStart(StandardTags, startStandardTags, 1)
-                Me.AddStart(StandardLessCommon, startStandardLessCommon, 2)
+                Me.AddStart(StandardAuthors, startStandardAuthors, lenStandardAuthors)
+                Me.AddStart(StandardCategories, startStandardCategories, lenStandardCategories)
+                Me.AddStart(StandardComments, startStandardComments, lenStandardComments)
+                Me.AddStart(StandardTags, startStandardTags, lenStandardTags)
+                Me.AddStart(StandardLessCommon, startStandardLessCommon, lenStandardLessCommon)
             Else
                 lenStandardCommon = 2
                 startstart = lenStandardCommon
             End If
 
             If Me.chkDocument Then
-                Me.AddStart(DocumentCommon, startDocumentCommon, 10)
-                Me.AddStart(DocumentLessCommon, startDocumentLessCommon, 15)
+                Me.AddStart(DocumentCommon, startDocumentCommon, lenDocumentCommon)
+                Me.AddStart(DocumentLessCommon, startDocumentLessCommon, lenDocumentLessCommon)
             End If
 
             If Me.chkPhoto Then
@@ -271,22 +271,22 @@ Partial Public Class Engine
                 Me.AddStart(PhotoGPS, startPhotoGPS, lenPhotoGPS)
             End If
 
-            Me.AddStart(Image, startImage, 14)
+            Me.AddStart(Image, startImage, lenImage)
             Me.AddStart(Media, startMedia, lenMedia)
-            Me.AddStart(Audio, startAudio, 10)
+            Me.AddStart(Audio, startAudio, lenAudio)
             Me.AddStart(Music, startMusic, lenMusic)
-            Me.AddStart(Video, startVideo, 14)
+            Me.AddStart(Video, startVideo, lenVideo)
             Me.AddStart(RecordedTV, startRecordedTV, lenRecordedTV)
 
-            Me.AddStart(Outlook, startOutlook, 5)
+            Me.AddStart(Outlook, startOutlook, lenOutlook)
             Me.AddStart(Communication, startCommunication, lenCommunication)
             Me.AddStart(Calendar, startCalendar, lenCalendar)
-            Me.AddStart(JournalNote, startJournal, 5)
-            Me.AddStart(JournalNote, startNote, 5)
-            Me.AddStart(Task, startTask, 15)
+            Me.AddStart(JournalNote, startJournal, lenJournal)
+            Me.AddStart(JournalNote, startNote, lenNote)
+            Me.AddStart(Task, startTask, lenTask)
             Me.AddStart(ContactCommon, startContactCommon, lenContactCommon)
             Me.AddStart(ContactLessCommon, startContactLessCommon, lenContactLessCommon)
-            Me.AddStart(EmailCommon, startEmailCommon, 8)
+            Me.AddStart(EmailCommon, startEmailCommon, lenEmailCommon)
             Me.AddStart(EmailLessCommon, startEmailLessCommon, lenEmailLessCommon)
 
             ' This snapshot is taken before CommunicationBody is added, so strstartstart2 marks
@@ -314,7 +314,7 @@ Partial Public Class Engine
             ' Both arrays must be sized after the last AddStart, since they use the final counter.
             ' IsUsed gets an upper bound of the counter plus 12, so 40 columns give IsUsed(0 To
             ' 52).
-            ReDim ToAddMetaDataString(1, ToAddMetaDataStringMaxCols)
+            ReDim ToAddMetaDataString(ToAddMaxRows, ToAddMetaDataStringMaxCols)
             ReDim IsUsed(9 + ToAddMetaDataStringMaxCols + 4 - 1)
 
             If startstart = 2 Then
