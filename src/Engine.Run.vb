@@ -140,8 +140,6 @@ Partial Public Class Engine
     '   Called by BreezeUpdateForm to update non-form version (SetSheetFAST)
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     Public Sub BreezeEndroutine()
-        Dim ua As TimeSpan
-
         Time = Now - datstart
         ResultFilename = System.IO.Path.Combine(getAppParentFolder(), "test.xlsx")
 
@@ -157,8 +155,6 @@ Partial Public Class Engine
     '   perform updateform w/o form elements (for use in FAST Breezecode version)
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     Public Sub BreezeUpdateForm()
-        Dim ua As TimeSpan
-
         FolderCount = I / 7
         FileCount = I
         CurrentPath = "hithere"

@@ -44,21 +44,21 @@ Partial Public Class Engine
         ' A start value of 0 means the group was not chosen. Otherwise it is the column index in
         ' ToAddMetadataString.
         If startStandardAuthors <> 0 Then
-            AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardAuthors)), MetaDataFile2.author.valueasobjecT)
+            AddValueAsObject(ToAddMetadataString(intAddNum, startStandardAuthors), MetaDataFile2.Author.ValueAsObject)
         End If
         If startStandardCategories <> 0 Then
-            AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardCategories)), MetaDataFile2.Category.valueasobjecT)
+            AddValueAsObject(ToAddMetadataString(intAddNum, startStandardCategories), MetaDataFile2.Category.ValueAsObject)
         End If
         If startStandardComments <> 0 Then
-            ToAddMetadataString(intAddNum, CInt(startStandardComments)) = NotZero(MetaDataFile2.Comment.value)
+            ToAddMetadataString(intAddNum, startStandardComments) = NotZero(MetaDataFile2.Comment.value)
         End If
         If startStandardTags <> 0 Then
-            AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardTags)), MetaDataFile2.Keywords.valueasobjecT)
+            AddValueAsObject(ToAddMetadataString(intAddNum, startStandardTags), MetaDataFile2.Keywords.ValueAsObject)
         End If
         If startStandardLessCommon <> 0 Then
-            AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardLessCommon)), MetaDataFile2.ItemAuthors.valueasobjecT)
+            AddValueAsObject(ToAddMetadataString(intAddNum, startStandardLessCommon), MetaDataFile2.ItemAuthors.ValueAsObject)
             ' The less common group fills two adjacent columns, the start and start + 1.
-            AddValueAsObject(ToAddMetadataString(intAddNum, CInt(startStandardLessCommon + 1)), MetaDataFile2.ItemParticipants.valueasobjecT)
+            AddValueAsObject(ToAddMetadataString(intAddNum, startStandardLessCommon + 1), MetaDataFile2.ItemParticipants.ValueAsObject)
         End If
         ' Dispatch must run on the numeric PerceivedType code before the next Select replaces it
         ' with display text.
