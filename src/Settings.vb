@@ -22,7 +22,7 @@ Public Class Settings
     Private ReadOnly Groups As New CheckedListBox With {.Dock = DockStyle.Fill, .CheckOnClick = True}
     Private ReadOnly Progress As New Label With {.Dock = DockStyle.Bottom, .Height = 100}
     Private WithEvents StartButton As New Button With {.Text = "Start", .Dock = DockStyle.Bottom}
-    Private WithEvents CancelButton As New Button With {.Text = "Cancel", .Dock = DockStyle.Bottom}
+    Private WithEvents CancelScanButton As New Button With {.Text = "Cancel", .Dock = DockStyle.Bottom}
     Private TableOpened As Boolean
 
     Public Sub New()
@@ -31,7 +31,7 @@ Public Class Settings
         For i = 0 To Switches.GetUpperBound(0)
             Groups.Items.Add(Switches(i, 1))
         Next
-        Controls.AddRange({Groups, StartButton, CancelButton, Progress})
+        Controls.AddRange({Groups, StartButton, CancelScanButton, Progress})
     End Sub
 
     Private Sub StartButton_Click(sender As Object, e As EventArgs) Handles StartButton.Click
@@ -42,7 +42,7 @@ Public Class Settings
         Call New Threading.Thread(AddressOf Engine.Start).Start()
     End Sub
 
-    Private Sub CancelButton_Click(sender As Object, e As EventArgs) Handles CancelButton.Click
+    Private Sub CancelScanButton_Click(sender As Object, e As EventArgs) Handles CancelScanButton.Click
         Engine.Cancel()
     End Sub
 
